@@ -4,7 +4,7 @@ Imports Xunit
 ' same display.
 Public Class QuitTests
 	Private Shared Function Xdotool(ByVal Arguments As String) As String
-		Dim Start As New ProcessStartInfo("timeout", "20 xdotool " & Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+		Dim Start As New ProcessStartInfo("timeout", "20 xdotool " & Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}
 		Using Tool As Process = Process.Start(Start)
 			Dim Output As String = Tool.StandardOutput.ReadToEnd()
 			Tool.WaitForExit()
