@@ -58,10 +58,10 @@ Friend Module Ui
 	End Function
 
 	' ④ with the length and value typed into the parameter dialog, then 計算.
-	Function Calc(ByVal Main As frmMain, ByVal Length As String, ByVal Value As String) As List(Of String)
+	Function Calc(ByVal Main As frmMain, ByVal VecLen As String, ByVal VecFirst As String) As List(Of String)
 		Return Click(Main.cmdCalc, Sub(Dialog)
-			frmParamInput.DefInstance.txtLen.Text = Length
-			frmParamInput.DefInstance.txtFirst.Text = Value
+			frmParamInput.DefInstance.txtLen.Text = VecLen
+			frmParamInput.DefInstance.txtFirst.Text = VecFirst
 			frmParamInput.DefInstance.cmdCalc.PerformClick()
 		End Sub)
 	End Function
