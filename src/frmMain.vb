@@ -161,16 +161,23 @@ Friend Class frmMain
 		'
 		Dim Cb As Short
 		' Boards are scanned from 15 down to 0, and each valid one is selected in turn, so the
-		' lowest valid number ends up current. With none valid, CurBD keeps its old value.
+		' lowest valid number ends up current. With none valid, the device is released and the
+		' failure shown.
 		Cb = 15
 		Do 
 			ret = AP74X_Valid(Cb)
 			If ret <> 0 Then
 				Call AP74X_SelBd(Cb)
 				CurBD = Cb
+				bBDInit = True
 			End If
 			Cb = Cb - 1
 		Loop While Cb >= 0
+		If bBDInit = False Then
+			Call AP74X_CloseDevice()
+			Call MsgBox("デバイスの初期化に失敗しました。", MsgBoxStyle.OKOnly, "デバイスの初期化")
+			Exit Sub
+		End If
 		bLibInit = True
 		ModeSet()
 	End Sub

@@ -35,6 +35,11 @@ Public Class MainTests
 			Assert.Equal({"デバイスの初期化に失敗しました。"}, Click(Main.cmdLibInit))
 			Assert.Equal("100001", Enabled(Main))
 		End Using
+		' Board 16 is installed, but ① scans 0-15 only: no board is valid.
+		Using Main As frmMain = Start("16")
+			Assert.Equal({"デバイスの初期化に失敗しました。"}, Click(Main.cmdLibInit))
+			Assert.Equal("100001", Enabled(Main))
+		End Using
 	End Sub
 
 	<Fact> Sub LoadTakesElfFileChosenInDialog()
@@ -52,9 +57,10 @@ Public Class MainTests
 	End Sub
 
 	<Fact> Sub LoadFailuresAndCancelKeepButtons()
-		' Board 16 is installed, but ① scans 0-15 only: no board is selected to reset.
-		Using Main As frmMain = Start("16")
+		' The device released behind the window: no board is selected to reset.
+		Using Main As frmMain = Start()
 			Click(Main.cmdLibInit)
+			AP74X_CloseDevice()
 			Assert.Equal({"ボードリセットに失敗しました。"}, Click(Main.cmdLoad))
 		End Using
 		Using Main As frmMain = Start()
