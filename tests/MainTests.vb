@@ -30,16 +30,14 @@ Public Class MainTests
 	End Sub
 
 	<Fact> Sub InitWithoutBoardFails()
-		' A blank setting: setting an empty one would remove the variable.
-		Using Main As frmMain = Start(" ")
-			Assert.Equal({"デバイスの初期化に失敗しました。"}, Click(Main.cmdLibInit))
-			Assert.Equal("100001", Enabled(Main))
-		End Using
-		' Board 16 is installed, but ① scans 0-15 only: no board is valid.
-		Using Main As frmMain = Start("16")
-			Assert.Equal({"デバイスの初期化に失敗しました。"}, Click(Main.cmdLibInit))
-			Assert.Equal("100001", Enabled(Main))
-		End Using
+		' No board (a blank setting: setting an empty one would remove the variable), and board 16,
+		' installed but outside the 0-15 that ① scans.
+		For Each Boards As String In {" ", "16"}
+			Using Main As frmMain = Start(Boards)
+				Assert.Equal({"デバイスの初期化に失敗しました。"}, Click(Main.cmdLibInit))
+				Assert.Equal("100001", Enabled(Main))
+			End Using
+		Next
 	End Sub
 
 	<Fact> Sub LoadTakesElfFileChosenInDialog()
