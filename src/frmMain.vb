@@ -92,7 +92,6 @@ Friend Class frmMain
 		'   ベクトルデータの設定
 		'
 		Dim State As Integer
-		Dim Vecload As Single
 		Dim chldata As Integer
 		Dim WaitCount As Integer
 		Dim Ans As Single
@@ -108,7 +107,7 @@ Friend Class frmMain
 		'
 		Dt = 1
 		' Handshake: raise strb, wait for ack = 1, then drop strb and wait for ack = 0.
-		Vecload = SAP74X_PutMem(strb, Dt, 0)
+		Call SAP74X_PutMem(strb, Dt, 0)
 		' The limit counts polling reads with no delay, so the real timeout depends on how fast
 		' the board reads.
 		WaitCount = 10000
@@ -121,7 +120,7 @@ Friend Class frmMain
 		'  起動停止処理
 		'
 		Dt = 0
-		Vecload = SAP74X_PutMem(strb, Dt, 0)
+		Call SAP74X_PutMem(strb, Dt, 0)
 		' After a first timeout WaitCount stays 0, so the second wait is skipped and the timeout
 		' message is shown.
 		If WaitCount <> 0 Then
