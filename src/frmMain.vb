@@ -263,10 +263,8 @@ ErrHand:
 	End Sub
 	'
 	Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		Dim Cancel As Short = eventArgs.Cancel
         If bLibInit = True Then
             Call AP74X_CloseDevice()
         End If
-		eventArgs.Cancel = Cancel
 	End Sub
 End Class
