@@ -16,14 +16,12 @@ Friend Class frmMain
 	'  サンプルアプリケーションのアドレスマップ（ＰＰＣ上のアドレス）
 	'
 	Const InitEnd As Integer = &H91000000 'サンプルの初期化終了フラグ
-	''' <summary>
-	''' The map gives each vector &amp;H400 bytes (vct2 - vct1 = 1024), so at 4 bytes per element a
-	''' vector holds at most 256 elements before vector 1 reaches vector 2.
-	''' </summary>
 	Const strb As Integer = &H91000004 '実行開始フラグ
 	Const ack As Integer = &H91000008 '実行終了フラグ
 	Const length As Integer = &H9100000C '実行ベクトル長
 	Const answer As Integer = &H91000010 '答え
+	' The map gives each vector &H400 bytes (vct2 - vct1 = 1024), so at 4 bytes per element a
+	' vector holds at most 256 elements before vector 1 reaches vector 2.
 	Const vct1 As Integer = &H91000014 'ベクトル１アドレス
 	Const vct2 As Integer = &H91000414 'ベクトル２アドレス
 	'
