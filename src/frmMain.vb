@@ -90,13 +90,13 @@ Friend Class frmMain
 		'   ベクトルデータの設定
 		'
 		Dim State As Integer
-		Dim chldata As Integer
+		Dim i As Integer
 		Dim WaitCount As Integer
 		Dim Ans As Single
 		' Element i goes at base + i * 4; for example, element 2 of vector 1 is at vct1 + 8.
-		For chldata = 0 To frmParamInput.DefInstance.VecLen - 1
-			Call SAP74X_PutMem(vct1 + (chldata * 4), frmParamInput.DefInstance.VecFirst, 0)
-			Call SAP74X_PutMem(vct2 + (chldata * 4), frmParamInput.DefInstance.VecFirst, 0)
+		For i = 0 To frmParamInput.DefInstance.VecLen - 1
+			Call SAP74X_PutMem(vct1 + (i * 4), frmParamInput.DefInstance.VecFirst, 0)
+			Call SAP74X_PutMem(vct2 + (i * 4), frmParamInput.DefInstance.VecFirst, 0)
 		Next 
 		' The length is written after the data and before the start flag is raised.
 		Call SAP74X_PutMem(length, frmParamInput.DefInstance.VecLen, 0)
